@@ -83,10 +83,10 @@ Public Class frm_Main
 			For Each x In ListBox1.SelectedItems
 				fld1 = ListBox1.GetItemText(x.ToString)
 				' Assumes a dot plus three-letter extension, e.g. "D:\v\clip01.mts" gives
-				' "D:\v\clip01_720.mp4 ". A path under 4 characters makes Substring throw.
+				' "D:\v\clip01_720.mp4". A path under 4 characters makes Substring throw.
 				nLen = fld1.Length - 4 ' -4 for get length checked kw delete .Mpg pr .Mts
-				fld2 = fld1.Substring(0, nLen) & "_720.mp4 "
-				stext = "HandBrakeCLI --preset=""Very Fast 720p30"" -i " & fld1 & " -o " & fld2
+				fld2 = fld1.Substring(0, nLen) & "_720.mp4"
+				stext = "HandBrakeCLI --preset=""Very Fast 720p30"" -i """ & fld1 & """ -o """ & fld2 & """ "
 
 				rtb_script.AppendText(vbCr)
 				rtb_script.AppendText(stext)
@@ -155,8 +155,8 @@ Public Class frm_Main
 		For i As Integer = ListBox1.Items.Count - 1 To 0 Step -1
 			fld1 = ListBox1.GetItemText(ListBox1.Items(i))
 			nLen = fld1.Length - 4 ' -4 for get length checked kw delete .Mpg pr .Mts
-			fld2 = fld1.Substring(0, nLen) & "_720.mp4 "
-			stext = "HandBrakeCLI --preset=""Very Fast 720p30"" -i " & fld1 & " -o " & fld2
+			fld2 = fld1.Substring(0, nLen) & "_720.mp4"
+			stext = "HandBrakeCLI --preset=""Very Fast 720p30"" -i """ & fld1 & """ -o """ & fld2 & """ "
 
 			rtb_script.AppendText(vbCr)
 			rtb_script.AppendText(stext)

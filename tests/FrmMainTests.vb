@@ -12,7 +12,8 @@ Public Class FrmMainTests
 
 	Const HandBrakeDefault As String = "C:\Cscript\HandBrakeCLI-1.4.2-win-x86_64"
 
-	Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+	' The space in the folder's name must stay inside the script's quoted paths.
+	Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "my videos " & Path.GetRandomFileName())
 	Private ReadOnly form As New frm_Main()
 
 	Public Sub New()
@@ -48,7 +49,7 @@ Public Class FrmMainTests
 	End Function
 
 	Private Shared Function ScriptLine(file As String) As String
-		Return "HandBrakeCLI --preset=""Very Fast 720p30"" -i " & file & " -o " & file.Substring(0, file.Length - 4) & "_720.mp4 "
+		Return "HandBrakeCLI --preset=""Very Fast 720p30"" -i """ & file & """ -o """ & file.Substring(0, file.Length - 4) & "_720.mp4"" "
 	End Function
 
 	<Fact>
