@@ -34,7 +34,7 @@ Public Class frm_Main
 		' List file Name with extend
 		Dim TV_filenamex As String() = System.IO.Directory.GetFiles(txt_loadpath.Text, cbo_file.Text)
 
-		Dim TV_files1, filename, filetype As String
+		Dim TV_files1 As String
 
 		For Each TV_file As String In TV_files
 
@@ -49,23 +49,14 @@ Public Class frm_Main
 
 	Private Sub btn_loadscript_Click(sender As Object, e As EventArgs) Handles btn_loadscript.Click
 
-		Dim stext, fld1, fld2, fld3, fld4, fld5, fld6, fld7, fld8, fld9, fld10 As String
+		Dim stext, fld1, fld2, fld10 As String
 		stext = ""
-		Dim Ile As Integer
-		Dim ix, d, d1 As String
 		Dim nLen As Integer
 
 		rtb_script.Clear()
 
 		fld1 = ""
 		fld2 = ""
-		fld3 = ""
-		fld4 = ""
-		fld5 = ""
-		fld6 = ""
-		fld7 = ""
-		fld8 = ""
-		fld9 = ""
 		fld10 = ""
 
 		stext = ""
@@ -125,23 +116,14 @@ Public Class frm_Main
 
 	Private Sub btn_loadallscript_Click(sender As Object, e As EventArgs) Handles btn_loadallscript.Click
 
-		Dim stext, fld1, fld2, fld3, fld4, fld5, fld6, fld7, fld8, fld9, fld10 As String
+		Dim stext, fld1, fld2, fld10 As String
 		stext = ""
-		Dim Ile As Integer
-		Dim ix, d, d1 As String
 		Dim nLen As Integer
 
 		rtb_script.Clear()
 
 		fld1 = ""
 		fld2 = ""
-		fld3 = ""
-		fld4 = ""
-		fld5 = ""
-		fld6 = ""
-		fld7 = ""
-		fld8 = ""
-		fld9 = ""
 		fld10 = ""
 
 		stext = ""
