@@ -31,9 +31,6 @@ Public Class frm_Main
 		' argument.
 		Dim TV_files As String() = System.IO.Directory.GetFiles(txt_loadpath.Text, cbo_file.Text)
 
-		' List file Name with extend
-		Dim TV_filenamex As String() = System.IO.Directory.GetFiles(txt_loadpath.Text, cbo_file.Text)
-
 		Dim TV_files1 As String
 
 		For Each TV_file As String In TV_files
