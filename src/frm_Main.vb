@@ -31,14 +31,14 @@ Public Class frm_Main
 		' argument.
 		Dim TV_files As String() = System.IO.Directory.GetFiles(txt_loadpath.Text, cbo_file.Text)
 
-		Dim TV_files1 As String
+		Dim TV_filename As String
 
 		For Each TV_file As String In TV_files
 
 			ListBox1.Items.Add(TV_file) 'add filename include Extend
 
-			TV_files1 = Path.GetFileNameWithoutExtension(TV_file) 'only Filename without extend
-			ListBox3.Items.Add(TV_files1)
+			TV_filename = Path.GetFileNameWithoutExtension(TV_file) 'only Filename without extend
+			ListBox3.Items.Add(TV_filename)
 
 
 		Next
