@@ -69,7 +69,7 @@ Public Class frm_Main
 
 
 			For Each x In ListBox1.SelectedItems
-				fld1 = ListBox1.GetItemText(x.ToString)
+				fld1 = ListBox1.GetItemText(x)
 				' Assumes a dot plus three-letter extension, e.g. "D:\v\clip01.mts" gives
 				' "D:\v\clip01_720.mp4". A path under 4 characters makes Substring throw.
 				nLen = fld1.Length - 4 ' -4 for get length checked kw delete .Mpg pr .Mts
